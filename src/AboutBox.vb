@@ -1,0 +1,7 @@
+Public Class AboutBox
+
+    Private Sub AboutBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = "About " & My.Application.Info.ProductName
+        L_Product.Text = My.Application.Info.ProductName & vbCrLf & "Version " & My.Application.Info.Version.ToString
+    End Sub
+End Class
