@@ -10,6 +10,7 @@ Public Class MainFormTests
     ' Application.StartupPath is the test host's folder here, and the form takes it as its own.
     Shared ReadOnly ConfigFile As String = Path.Combine(Application.StartupPath, "probs.txt")
     Dim Form As MainForm
+    Dim Answered As Form
 
     Private Shared Function Section(ID As String, Summary As String, Optional Updated As String = "2026-01-12 10:00:00") As String
         Return "[" & ID & "]" & vbLf & "Summary=" & Summary & vbLf & "Message=m" & vbLf & "CreatedBy=ann" & vbLf &
@@ -19,6 +20,9 @@ Public Class MainFormTests
     Private Function Open(Text As String) As MainForm
         File.WriteAllText(ConfigFile, Text)
         Form = My.MyProject.Forms.MainForm
+        ' The hidden FC and SD buttons do at once what the timers do; shown, they take a click.
+        Form.Button1.Visible = True
+        Form.Button2.Visible = True
         Form.Show()
         Application.DoEvents()
         Return Form
@@ -31,6 +35,22 @@ Public Class MainFormTests
             If f IsNot Form AndAlso Not f.Modal Then Balloons.Add(f)
         Next
     End Function
+
+    ' Answers the next dialog (a MsgBox or the About box) with the given result.
+    Private Sub Answer(Result As DialogResult)
+        Dim t As New Timer With {.Interval = 100}
+        Answered = Nothing
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then Answered = f
+                               Next
+                               If Answered IsNot Nothing Then
+                                   t.Stop()
+                                   Answered.DialogResult = Result
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Close()
@@ -57,5 +77,168 @@ Public Class MainFormTests
         Assert.Equal("Com Prob, Issues:2", f.NI_Notify.Text)
         Assert.Contains("Mail down" & vbCrLf, Balloons.Last.Text)
         Assert.EndsWith("Printer jam" & vbCrLf, Balloons.Last.Text)
+    End Sub
+
+    ' Only a window manager minimizes a window, so one is started here. The window is taken back
+    ' to its start state, out of the taskbar, before it is minimized: Mono recreates a window
+    ' whose ShowInTaskbar flips, and the new one comes up Normal. Mono raises no Resize when the
+    ' window is restored.
+    <Fact>
+    Public Sub J2_TrayClickRestoresTheMinimizedWindow()
+        Dim f = Open(Section("a", "Mail down"))
+        Assert.True(f.ShowInTaskbar)
+        Dim wm = Process.Start("openbox")
+        Try
+            Settle(30)
+            f.ShowInTaskbar = False
+            Settle(10)
+            f.WindowState = FormWindowState.Minimized
+            Settle(10)
+            Assert.Equal(FormWindowState.Minimized, f.WindowState)
+            Assert.False(f.ShowInTaskbar)
+            GetType(NotifyIcon).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(f.NI_Notify, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            Settle(10)
+            Assert.Equal(FormWindowState.Normal, f.WindowState)
+        Finally
+            wm.Kill()
+        End Try
+    End Sub
+
+    Private Shared Sub Settle(Tenths As Integer)
+        For i = 1 To Tenths
+            Threading.Thread.Sleep(100)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub J3_NewIssueIsAppendedOnlyWithEveryField()
+        Dim f = Open(Section("a", "Mail down"))
+        f.B_New.PerformClick()
+        Assert.True(IsDate(f.TB_CreatedAt.Text))
+        Assert.Equal("", f.TB_Summary.Text)
+        f.TB_Summary.Text = "Disk full"
+        f.TB_Message.Text = "m"
+        f.TB_CreatedBy.Text = "bob"
+        f.TB_Duration.Text = "1h"
+        f.B_Save.PerformClick()
+        Dim saved = File.ReadAllText(ConfigFile)
+        Assert.StartsWith("[a]", saved)
+        Assert.Contains("Summary=Disk full", saved)
+
+        f.B_New.PerformClick()
+        f.TB_Summary.Text = "Fan noise"
+        Answer(DialogResult.OK)
+        f.B_Save.PerformClick()
+        Assert.Equal("More Information", Answered.Text)
+        Assert.Equal(saved, File.ReadAllText(ConfigFile))
+    End Sub
+
+    <Fact>
+    Public Sub J4_EditWritesTheNewValuesAndUpdatedTime()
+        Dim f = Open(Section("a", "Mail down"))
+        f.TB_Duration.Text = "3h"
+        f.B_Save.PerformClick()
+        Dim saved = File.ReadAllText(ConfigFile)
+        Assert.Contains("Duration=3h", saved)
+        Assert.DoesNotContain("Updated=" & CStr(#1/12/2026 10:00:00 AM#), saved)
+    End Sub
+
+    <Fact>
+    Public Sub J5_NextCyclesAndWraps()
+        Dim f = Open(Section("a", "Mail down") & Section("b", "Printer jam"))
+        f.B_Next.PerformClick()
+        Assert.EndsWith("Printer jam", f.TB_Summary.Text)
+        f.B_Next.PerformClick()
+        Assert.EndsWith("Mail down", f.TB_Summary.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J6_AcknowledgeDropsTheIssueFromTheBalloonOnly()
+        Dim text = Section("a", "Mail down") & Section("b", "Printer jam")
+        Dim f = Open(text)
+        f.B_Ack.PerformClick()
+        Assert.False(f.B_Ack.Enabled)
+        f.Button2.PerformClick()
+        Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
+        Assert.DoesNotContain("Mail down", Balloons.Last.Text)
+        Assert.Equal(text, File.ReadAllText(ConfigFile))
+    End Sub
+
+    <Fact>
+    Public Sub J7_DeleteAsksThenRewritesTheFile()
+        Dim text = Section("a", "Mail down") & Section("b", "Printer jam")
+        Dim f = Open(text)
+        Answer(DialogResult.No)
+        f.B_Delete.PerformClick()
+        Assert.Equal(text, File.ReadAllText(ConfigFile))
+
+        Answer(DialogResult.Yes)
+        f.B_Delete.PerformClick()
+        Assert.StartsWith("[b]", File.ReadAllText(ConfigFile))
+        Assert.EndsWith("Printer jam", f.TB_Summary.Text)
+        Assert.False(f.B_Next.Enabled)
+
+        Answer(DialogResult.Yes)
+        f.B_Delete.PerformClick()
+        Assert.Equal("", File.ReadAllText(ConfigFile))
+        Assert.Equal("", f.TB_Summary.Text)
+        Assert.False(f.GroupBox.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub J8_AboutNamesTheProgramAndItsVersion()
+        Dim f = Open("")
+        Answer(DialogResult.OK)
+        f.B_About.PerformClick()
+        Assert.Equal("Com Prob" & vbCrLf & "Version 1.0.0.0", CType(Answered, AboutBox).L_Product.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J9_FileCheckShowsNewIssues()
+        Dim f = Open(Section("a", "Mail down"))
+        f.B_Ack.PerformClick()
+        File.AppendAllText(ConfigFile, Section("b", "Printer jam"))
+        f.Button1.PerformClick()
+        Assert.Equal("Printer jam" & vbCrLf, Balloons.Last.Text)
+        Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FileCheckFlagsUpdatedIssuesDropsGoneOnesAndRetriesAfterAReadError()
+        Dim f = Open(Section("a", "Mail down") & Section("b", "Printer jam"))
+        f.B_Ack.PerformClick()
+        File.WriteAllText(ConfigFile, Section("a", "Mail down", Now.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss")))
+        f.Button1.PerformClick()
+        Assert.Equal("* Mail down" & vbCrLf, Balloons.Last.Text)
+
+        File.WriteAllText(ConfigFile, "[c]" & vbLf & "Summary" & vbLf)
+        f.Button1.PerformClick()
+        Dim failed = File.GetLastWriteTime(ConfigFile)
+        File.WriteAllText(ConfigFile, Section("c", "Fan noise"))
+        File.SetLastWriteTime(ConfigFile, failed)
+        f.Button1.PerformClick()
+        Assert.Equal("Fan noise" & vbCrLf, Balloons.Last.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J10_ReminderRepeatsUntilAllAreAcknowledged()
+        Dim f = Open(Section("a", "Mail down"))
+        Balloons.ForEach(Sub(b) b.Close())
+        f.Button2.PerformClick()
+        Assert.Single(Balloons)
+        f.B_Ack.PerformClick()
+        f.Button2.PerformClick()
+        Assert.Equal("Com Prob", f.NI_Notify.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J11_CloseRemovesTheTrayIcon()
+        Dim f = Open("")
+        f.Close()
+        Assert.Null(f.NI_Notify)
+        Assert.True(f.IsDisposed)
+        Form = Nothing
     End Sub
 End Class
