@@ -21,7 +21,7 @@ Public Class Problem
             If line = "" Then
                 Exit While
             End If
-            parts = line.Split(New Char() {"="c})
+            parts = line.Split(New Char() {"="c}, 2)
             If parts.Length < 2 Then
                 err = New MalformedConfigFile With {.Message = "Config file line contains no ""="" at " + line}
                 Throw err
@@ -52,7 +52,7 @@ Public Class Problem
     Public Sub Save(ByRef sw As StreamWriter)
         sw.WriteLine("[" + ID + "]")
         sw.WriteLine("Summary=" + Summary)
-        sw.WriteLine("Message=" + Message.Replace(vbCrLf, "|"))
+        sw.WriteLine("Message=" + Message.Replace(vbCrLf, "|").Replace(vbLf, "|"))
         sw.WriteLine("CreatedBy=" + CreatedBy)
         sw.WriteLine("CreatedAt=" + CStr(CreatedAt))
         sw.WriteLine("Duration=" + Duration)

@@ -4,8 +4,8 @@ Public Class ProblemTests
 
     <Fact>
     Public Sub SaveAndLoadKeepEveryFieldAndStopAtTheBlankLine()
-        Dim a As New Problem With {.ID = "a", .Summary = "Quota", .CreatedBy = "ann", .Duration = "1h",
-            .Message = "line one" & vbCrLf & "line two",
+        Dim a As New Problem With {.ID = "a", .Summary = "Quota = 5", .CreatedBy = "ann", .Duration = "1h",
+            .Message = "line one" & vbLf & "line two = x" & vbCrLf & "three",
             .CreatedAt = #1/12/2026 10:00:00 AM#, .Updated = #1/12/2026 11:00:00 AM#}
         Dim ms As New MemoryStream
         Dim sw As New StreamWriter(ms)
@@ -19,8 +19,8 @@ Public Class ProblemTests
         b.Load(sr, "a")
         Assert.Equal("[a]", sr.ReadLine())
         Assert.Equal("a", b.ID)
-        Assert.Equal("Quota", b.Summary)
-        Assert.Equal("line one" & vbCrLf & "line two", b.Message)
+        Assert.Equal("Quota = 5", b.Summary)
+        Assert.Equal("line one" & vbCrLf & "line two = x" & vbCrLf & "three", b.Message)
         Assert.Equal("ann", b.CreatedBy)
         Assert.Equal(a.CreatedAt, b.CreatedAt)
         Assert.Equal("1h", b.Duration)
