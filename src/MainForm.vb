@@ -213,7 +213,23 @@ Public Class MainForm
                 MsgBox("Error reading message file, delete or fix ""Probs.txt"" in """ & vbCrLf & Application.StartupPath & vbCrLf & """ to reset", MsgBoxStyle.Critical, "Error")
                 End
             End If
-            Problems.RemoveAll(Function(x As Problem) x.Removed)
+            ' Nothing is dropped after a failed read, whose Removed flags are incomplete. The index
+            ' follows the shown issue, and if another copy removed it the first issue is shown.
+            Dim Shown As Problem = Nothing
+            If ProblemIndex <> -1 Then
+                Shown = Problems(ProblemIndex)
+            End If
+            If ReadError = 0 Then
+                Problems.RemoveAll(Function(x As Problem) x.Removed)
+            End If
+            If Shown IsNot Nothing Then
+                ProblemIndex = Problems.IndexOf(Shown)
+                If ProblemIndex = -1 Then
+                    ClearFormOrSetIndexToFirst()
+                    UpdateFormWithProblem()
+                End If
+            End If
+            B_Next.Enabled = Problems.Count > 1
             If bDisplayNewIssues Then
                 DisplayProblemBaloon()
             End If

@@ -23,7 +23,7 @@ Public Class Problem
             End If
             parts = line.Split(New Char() {"="c}, 2)
             If parts.Length < 2 Then
-                err = New MalformedConfigFile With {.Message = "Config file line contains no ""="" at " + line}
+                err = New MalformedConfigFile("Config file line contains no ""="" at " + line)
                 Throw err
             Else
                 Select Case parts(0)
@@ -73,5 +73,7 @@ Public Class Problem
 End Class
 Public Class MalformedConfigFile
     Inherits Exception
-    Public Message As String
+    Public Sub New(Message As String)
+        MyBase.New(Message)
+    End Sub
 End Class

@@ -207,19 +207,29 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub FileCheckFlagsUpdatedIssuesDropsGoneOnesAndRetriesAfterAReadError()
-        Dim f = Open(Section("a", "Mail down") & Section("b", "Printer jam"))
+        Dim f = Open(Section("a", "Mail down") & Section("b", "Printer jam") & Section("c", "Fan noise"))
+        f.B_Next.PerformClick()
+        f.B_Next.PerformClick()
         f.B_Ack.PerformClick()
-        File.WriteAllText(ConfigFile, Section("a", "Mail down", Now.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss")))
+        File.WriteAllText(ConfigFile, Section("b", "Printer jam") & Section("c", "Fan noise", Now.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss")))
         f.Button1.PerformClick()
-        Assert.Equal("* Mail down" & vbCrLf, Balloons.Last.Text)
+        Assert.EndsWith("* Fan noise" & vbCrLf, Balloons.Last.Text)
+        ' The shown issue stays the current one when one before it is gone.
+        Answer(DialogResult.Yes)
+        f.B_Delete.PerformClick()
+        Assert.StartsWith("[b]", File.ReadAllText(ConfigFile))
+        Assert.DoesNotContain("[c]", File.ReadAllText(ConfigFile))
 
-        File.WriteAllText(ConfigFile, "[c]" & vbLf & "Summary" & vbLf)
+        ' A failed read keeps every issue.
+        File.WriteAllText(ConfigFile, "[d]" & vbLf & "Summary" & vbLf)
         f.Button1.PerformClick()
+        f.Button2.PerformClick()
+        Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
         Dim failed = File.GetLastWriteTime(ConfigFile)
-        File.WriteAllText(ConfigFile, Section("c", "Fan noise"))
+        File.WriteAllText(ConfigFile, Section("d", "Disk full"))
         File.SetLastWriteTime(ConfigFile, failed)
         f.Button1.PerformClick()
-        Assert.Equal("Fan noise" & vbCrLf, Balloons.Last.Text)
+        Assert.Equal("Disk full" & vbCrLf, Balloons.Last.Text)
     End Sub
 
     <Fact>
