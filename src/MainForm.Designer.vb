@@ -30,10 +30,10 @@ Partial Class MainForm
         Me.B_Delete = New System.Windows.Forms.Button()
         Me.NI_Notify = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.B_Save = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.B_CheckFile = New System.Windows.Forms.Button()
         Me.TimerNotify = New System.Windows.Forms.Timer(Me.components)
         Me.TimerCheckFile = New System.Windows.Forms.Timer(Me.components)
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.B_Notify = New System.Windows.Forms.Button()
         Me.GroupBox = New System.Windows.Forms.GroupBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.TB_Summary = New System.Windows.Forms.TextBox()
@@ -111,15 +111,15 @@ Partial Class MainForm
         Me.B_Save.Text = "Save"
         Me.B_Save.UseVisualStyleBackColor = True
         '
-        'Button1
+        'B_CheckFile
         '
-        Me.Button1.Location = New System.Drawing.Point(255, -1)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(56, 23)
-        Me.Button1.TabIndex = 99
-        Me.Button1.Text = "FC"
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
+        Me.B_CheckFile.Location = New System.Drawing.Point(255, -1)
+        Me.B_CheckFile.Name = "B_CheckFile"
+        Me.B_CheckFile.Size = New System.Drawing.Size(56, 23)
+        Me.B_CheckFile.TabIndex = 99
+        Me.B_CheckFile.Text = "FC"
+        Me.B_CheckFile.UseVisualStyleBackColor = True
+        Me.B_CheckFile.Visible = False
         '
         'TimerNotify
         '
@@ -131,15 +131,15 @@ Partial Class MainForm
         Me.TimerCheckFile.Enabled = True
         Me.TimerCheckFile.Interval = 60000
         '
-        'Button2
+        'B_Notify
         '
-        Me.Button2.Location = New System.Drawing.Point(317, -1)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(44, 23)
-        Me.Button2.TabIndex = 100
-        Me.Button2.Text = "SD"
-        Me.Button2.UseVisualStyleBackColor = True
-        Me.Button2.Visible = False
+        Me.B_Notify.Location = New System.Drawing.Point(317, -1)
+        Me.B_Notify.Name = "B_Notify"
+        Me.B_Notify.Size = New System.Drawing.Size(44, 23)
+        Me.B_Notify.TabIndex = 100
+        Me.B_Notify.Text = "SD"
+        Me.B_Notify.UseVisualStyleBackColor = True
+        Me.B_Notify.Visible = False
         '
         'GroupBox
         '
@@ -274,8 +274,8 @@ Partial Class MainForm
         Me.ClientSize = New System.Drawing.Size(373, 304)
         Me.Controls.Add(Me.B_About)
         Me.Controls.Add(Me.GroupBox)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.B_Notify)
+        Me.Controls.Add(Me.B_CheckFile)
         Me.Controls.Add(Me.B_Save)
         Me.Controls.Add(Me.B_Delete)
         Me.Controls.Add(Me.B_New)
@@ -298,10 +298,10 @@ Partial Class MainForm
     Friend WithEvents B_Delete As System.Windows.Forms.Button
     Friend WithEvents NI_Notify As System.Windows.Forms.NotifyIcon
     Friend WithEvents B_Save As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents B_CheckFile As System.Windows.Forms.Button
     Friend WithEvents TimerNotify As System.Windows.Forms.Timer
     Friend WithEvents TimerCheckFile As System.Windows.Forms.Timer
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents B_Notify As System.Windows.Forms.Button
     Friend WithEvents GroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents TB_Summary As System.Windows.Forms.TextBox

@@ -314,12 +314,12 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub B_CheckFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_CheckFile.Click
         ' Runs the file check now instead of waiting for the timer.
         TimerCheckFile_Tick(Nothing, Nothing)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub B_Notify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Notify.Click
         TimerNotify_Tick(Nothing, Nothing)
     End Sub
 End Class

@@ -21,8 +21,8 @@ Public Class MainFormTests
         File.WriteAllText(ConfigFile, Text)
         Form = My.MyProject.Forms.MainForm
         ' The hidden FC and SD buttons do at once what the timers do; shown, they take a click.
-        Form.Button1.Visible = True
-        Form.Button2.Visible = True
+        Form.B_CheckFile.Visible = True
+        Form.B_Notify.Visible = True
         Form.Show()
         Application.DoEvents()
         Return Form
@@ -160,7 +160,7 @@ Public Class MainFormTests
         Dim f = Open(text)
         f.B_Ack.PerformClick()
         Assert.False(f.B_Ack.Enabled)
-        f.Button2.PerformClick()
+        f.B_Notify.PerformClick()
         Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
         Assert.DoesNotContain("Mail down", Balloons.Last.Text)
         Assert.Equal(text, File.ReadAllText(ConfigFile))
@@ -200,7 +200,7 @@ Public Class MainFormTests
         Dim f = Open(Section("a", "Mail down"))
         f.B_Ack.PerformClick()
         File.AppendAllText(ConfigFile, Section("b", "Printer jam"))
-        f.Button1.PerformClick()
+        f.B_CheckFile.PerformClick()
         Assert.Equal("Printer jam" & vbCrLf, Balloons.Last.Text)
         Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
     End Sub
@@ -212,7 +212,7 @@ Public Class MainFormTests
         f.B_Next.PerformClick()
         f.B_Ack.PerformClick()
         File.WriteAllText(ConfigFile, Section("b", "Printer jam") & Section("c", "Fan noise", Now.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss")))
-        f.Button1.PerformClick()
+        f.B_CheckFile.PerformClick()
         Assert.EndsWith("* Fan noise" & vbCrLf, Balloons.Last.Text)
         ' The shown issue stays the current one when one before it is gone.
         Answer(DialogResult.Yes)
@@ -222,13 +222,13 @@ Public Class MainFormTests
 
         ' A failed read keeps every issue.
         File.WriteAllText(ConfigFile, "[d]" & vbLf & "Summary" & vbLf)
-        f.Button1.PerformClick()
-        f.Button2.PerformClick()
+        f.B_CheckFile.PerformClick()
+        f.B_Notify.PerformClick()
         Assert.Equal("Com Prob, Issues:1", f.NI_Notify.Text)
         Dim failed = File.GetLastWriteTime(ConfigFile)
         File.WriteAllText(ConfigFile, Section("d", "Disk full"))
         File.SetLastWriteTime(ConfigFile, failed)
-        f.Button1.PerformClick()
+        f.B_CheckFile.PerformClick()
         Assert.Equal("Disk full" & vbCrLf, Balloons.Last.Text)
     End Sub
 
@@ -236,10 +236,10 @@ Public Class MainFormTests
     Public Sub J10_ReminderRepeatsUntilAllAreAcknowledged()
         Dim f = Open(Section("a", "Mail down"))
         Balloons.ForEach(Sub(b) b.Close())
-        f.Button2.PerformClick()
+        f.B_Notify.PerformClick()
         Assert.Single(Balloons)
         f.B_Ack.PerformClick()
-        f.Button2.PerformClick()
+        f.B_Notify.PerformClick()
         Assert.Equal("Com Prob", f.NI_Notify.Text)
     End Sub
 
