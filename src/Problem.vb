@@ -14,7 +14,6 @@ Public Class Problem
         While Not sr.EndOfStream
             Dim line As String
             Dim parts() As String
-            Dim err As MalformedConfigFile
             line = sr.ReadLine
             ' A blank line ends this problem's section, matching the empty line Save writes, so
             ' reading stops before the next section.
@@ -23,8 +22,7 @@ Public Class Problem
             End If
             parts = line.Split(New Char() {"="c}, 2)
             If parts.Length < 2 Then
-                err = New MalformedConfigFile("Config file line contains no ""="" at " + line)
-                Throw err
+                Throw New MalformedConfigFile("Config file line contains no ""="" at " + line)
             Else
                 Select Case parts(0)
                     Case "Summary"
