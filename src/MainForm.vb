@@ -123,40 +123,40 @@ Public Class MainForm
     End Sub
 
     Private Sub SaveFile()
-        Dim sr As IO.StreamWriter = Nothing
+        Dim sw As IO.StreamWriter = Nothing
         Try
             ' The whole file is rewritten from the list. On a write error the user is asked to
             ' retry, and nothing is rethrown.
-            sr = New IO.StreamWriter(ConfigFile, False)
+            sw = New IO.StreamWriter(ConfigFile, False)
             Problems.ForEach(Sub(x As Problem)
-                                 x.Save(sr)
+                                 x.Save(sw)
                              End Sub)
-            sr.Close()
+            sw.Close()
         Catch ex As Exception
             MsgBox("Error writting file, Please try again", MsgBoxStyle.Information, "Error")
         Finally
-            If (sr IsNot Nothing) Then
-                sr.Dispose()
+            If (sw IsNot Nothing) Then
+                sw.Dispose()
             End If
-            sr = Nothing
+            sw = Nothing
         End Try
     End Sub
 
     Private Sub LoadProblems()
         If System.IO.File.Exists(ConfigFile) = False Then
-            Dim sr As IO.StreamWriter = Nothing
+            Dim sw As IO.StreamWriter = Nothing
             Try
-                sr = System.IO.File.CreateText(ConfigFile)
-                sr.Close()
+                sw = System.IO.File.CreateText(ConfigFile)
+                sw.Close()
                 ' Recorded so the next timer tick does not reload the new empty file.
                 LastModify = System.IO.File.GetLastWriteTime(ConfigFile)
             Catch ex As Exception
                 'No file ? Someone else do it
             Finally
-                If (sr IsNot Nothing) Then
-                    sr.Dispose()
+                If (sw IsNot Nothing) Then
+                    sw.Dispose()
                 End If
-                sr = Nothing
+                sw = Nothing
             End Try
         Else
             Dim sr As IO.StreamReader = Nothing
@@ -236,9 +236,9 @@ Public Class MainForm
             ' While minimized, this points at the first unacknowledged issue so restoring the
             ' window shows it.
             If Me.WindowState = FormWindowState.Minimized Then
-                Dim nt As Problem = Problems.Find(Function(x As Problem) x.Acknowledge = Nothing)
-                If nt IsNot Nothing Then
-                    ProblemIndex = Problems.IndexOf(nt)
+                Dim Unacknowledged As Problem = Problems.Find(Function(x As Problem) x.Acknowledge = Nothing)
+                If Unacknowledged IsNot Nothing Then
+                    ProblemIndex = Problems.IndexOf(Unacknowledged)
                 End If
                 ClearFormOrSetIndexToFirst()
                 UpdateFormWithProblem()
@@ -294,22 +294,22 @@ Public Class MainForm
     End Sub
 
     Private Sub DisplayProblemBaloon()
-        Dim Mk As String = ""
+        Dim Summaries As String = ""
         For Each p As Problem In Problems
             If p.Acknowledge <> Nothing Then
                 'Already acknowledged
             Else
-                Mk &= p.Summary
-                Mk &= vbCrLf
+                Summaries &= p.Summary
+                Summaries &= vbCrLf
             End If
         Next
-        If Mk = "" Then
+        If Summaries = "" Then
             NI_Notify.Text = "Com Prob"
         Else
             ' The trailing separator after each summary adds one empty part, so two summaries give
             ' 3 parts and a count of 2.
-            NI_Notify.Text = "Com Prob, Issues:" & (Mk.Split(vbCrLf).Length - 1).ToString
-            NI_Notify.ShowBalloonTip(30000, "Current Issues", Mk, ToolTipIcon.Info)
+            NI_Notify.Text = "Com Prob, Issues:" & (Summaries.Split(vbCrLf).Length - 1).ToString
+            NI_Notify.ShowBalloonTip(30000, "Current Issues", Summaries, ToolTipIcon.Info)
         End If
 
     End Sub
