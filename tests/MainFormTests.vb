@@ -58,7 +58,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J1_StartCreatesTheFileOrShowsTheFirstUnacknowledgedIssue()
+    Public Sub StartCreatesTheFileOrShowsTheFirstUnacknowledgedIssue()
         Dim beside = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "probs.txt")
         File.Delete(beside)
         Using p = Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ComProb.exe") & """")
@@ -84,7 +84,7 @@ Public Class MainFormTests
     ' whose ShowInTaskbar flips, and the new one comes up Normal. Mono raises no Resize when the
     ' window is restored.
     <Fact>
-    Public Sub J2_TrayClickRestoresTheMinimizedWindow()
+    Public Sub TrayClickRestoresTheMinimizedWindow()
         Dim f = Open(Section("a", "Mail down"))
         Assert.True(f.ShowInTaskbar)
         Dim wm = Process.Start("openbox")
@@ -113,7 +113,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J3_NewIssueIsAppendedOnlyWithEveryField()
+    Public Sub NewIssueIsAppendedOnlyWithEveryField()
         Dim f = Open(Section("a", "Mail down"))
         f.B_New.PerformClick()
         Assert.True(IsDate(f.TB_CreatedAt.Text))
@@ -136,7 +136,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J4_EditWritesTheNewValuesAndUpdatedTime()
+    Public Sub EditWritesTheNewValuesAndUpdatedTime()
         Dim f = Open(Section("a", "Mail down"))
         f.TB_Duration.Text = "3h"
         f.B_Save.PerformClick()
@@ -146,7 +146,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J5_NextCyclesAndWraps()
+    Public Sub NextCyclesAndWraps()
         Dim f = Open(Section("a", "Mail down") & Section("b", "Printer jam"))
         f.B_Next.PerformClick()
         Assert.EndsWith("Printer jam", f.TB_Summary.Text)
@@ -155,7 +155,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J6_AcknowledgeDropsTheIssueFromTheBalloonOnly()
+    Public Sub AcknowledgeDropsTheIssueFromTheBalloonOnly()
         Dim text = Section("a", "Mail down") & Section("b", "Printer jam")
         Dim f = Open(text)
         f.B_Ack.PerformClick()
@@ -167,7 +167,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J7_DeleteAsksThenRewritesTheFile()
+    Public Sub DeleteAsksThenRewritesTheFile()
         Dim text = Section("a", "Mail down") & Section("b", "Printer jam")
         Dim f = Open(text)
         Answer(DialogResult.No)
@@ -188,7 +188,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J8_AboutNamesTheProgramAndItsVersion()
+    Public Sub AboutNamesTheProgramAndItsVersion()
         Dim f = Open("")
         Answer(DialogResult.OK)
         f.B_About.PerformClick()
@@ -196,7 +196,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J9_FileCheckShowsNewIssues()
+    Public Sub FileCheckShowsNewIssues()
         Dim f = Open(Section("a", "Mail down"))
         f.B_Ack.PerformClick()
         File.AppendAllText(ConfigFile, Section("b", "Printer jam"))
@@ -233,7 +233,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J10_ReminderRepeatsUntilAllAreAcknowledged()
+    Public Sub ReminderRepeatsUntilAllAreAcknowledged()
         Dim f = Open(Section("a", "Mail down"))
         Balloons.ForEach(Sub(b) b.Close())
         f.B_Notify.PerformClick()
@@ -244,7 +244,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub J11_CloseRemovesTheTrayIcon()
+    Public Sub CloseRemovesTheTrayIcon()
         Dim f = Open("")
         f.Close()
         Assert.Null(f.NI_Notify)
